@@ -1,0 +1,15 @@
+''' <summary>
+''' About box opened from File > About. Shows the title, version and copyright of the program.
+''' </summary>
+Public Class AboutBox1
+    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = "About " & My.Application.Info.Title
+        LabelTitle.Text = My.Application.Info.Title
+        LabelVersion.Text = "Version " & My.Application.Info.Version.ToString
+        LabelCopyright.Text = My.Application.Info.Copyright
+    End Sub
+
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+        Me.Close()
+    End Sub
+End Class
