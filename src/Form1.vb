@@ -354,7 +354,8 @@ Public Class Form1
     Private Sub btnchecklogsMouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnchecklogs.MouseHover
         Dim my_tooltip As String = "This only checks for audit failures. " & vbCrLf & "If you want to check for all the event logs that occurred," & vbCrLf & " use 'Event log query' instead"
 
-        ToolTip1.Show(my_tooltip, btnchecklogs)
+        ' Shown below the button: a tip under the mouse would raise MouseLeave and hide itself.
+        ToolTip1.Show(my_tooltip, btnchecklogs, 0, btnchecklogs.Height)
 
 
     End Sub
@@ -966,18 +967,19 @@ Public Class Form1
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         LinkLabel1.LinkVisited = True
-        System.Diagnostics.Process.Start("http://homepage.example")
+        ' The links open through the desktop's xdg-open, as Mono's shell execute can't open a URL.
+        System.Diagnostics.Process.Start("xdg-open", "http://homepage.example")
 
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         LinkLabel2.LinkVisited = True
-        System.Diagnostics.Process.Start("http://blog.example")
+        System.Diagnostics.Process.Start("xdg-open", "http://blog.example")
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         LinkLabel3.LinkVisited = True
-        System.Diagnostics.Process.Start("mailto:support@mail.example")
+        System.Diagnostics.Process.Start("xdg-open", "mailto:support@mail.example")
     End Sub
 
     Private Sub tabInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabInfo.Click
