@@ -24,8 +24,8 @@ Public Class EventLogTests
         Using f = Open()
             f.TabControl1.SelectedIndex = 1
             Cursor.Position = f.btnchecklogs.PointToScreen(New Drawing.Point(10, 10))
-            GetType(Control).GetMethod("OnMouseHover", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.btnchecklogs, {EventArgs.Empty})
-            Dim tip = CType(GetType(ToolTip).GetField("tooltip_window", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f.ToolTip1), Control)
+            GetType(Control).GetMethod("OnMouseHover", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.btnchecklogs, {EventArgs.Empty})
+            Dim tip = CType(GetType(ToolTip).GetField("tooltip_window", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.ToolTip1), Control)
             Assert.True(tip.Visible)
             Assert.StartsWith("This only checks for audit failures.", tip.Text)
             Assert.False(tip.Bounds.Contains(Cursor.Position))

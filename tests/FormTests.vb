@@ -53,7 +53,7 @@ Public Class FormTests
         Using f = Open()
             f.TabControl1.SelectedIndex = 4
             For Each link In {f.LinkLabel1, f.LinkLabel2, f.LinkLabel3}
-                GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
             Next
         End Using
         For i = 1 To 50
