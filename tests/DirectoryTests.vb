@@ -2,13 +2,6 @@ Public Class DirectoryTests
     Private Const LockedOnA = "DC:DCA; Lockout Time - 3/5/2010 2:01:02 PM; Bad pwd time - 3/5/2010 2:01:02 PM; Bad pwd count - 3"
     Private Const BadPasswordOnB = "DC:DCB; Lockout Time - NA; Bad pwd time - 3/5/2010 7:05:41 AM; Bad pwd count - 1"
 
-    Private Function CheckLockout(ByVal f As Form1, ByVal user As String, ByVal ParamArray dcs() As String) As List(Of String)
-        f.TabControl1.SelectedIndex = 0
-        f.TextBox1.Text = user
-        Check(f.CheckedListBox1, dcs)
-        Return Answer(Sub() f.Button1.PerformClick())
-    End Function
-
     <Fact>
     Public Sub DcListFillsOnStart()
         Using f = Open()

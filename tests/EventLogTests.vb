@@ -2,9 +2,7 @@ Public Class EventLogTests
     <Fact>
     Public Sub AuditFailuresAtTheLockoutOrBadPasswordTime()
         Using f = Open()
-            f.TextBox1.Text = "jdoe"
-            Check(f.CheckedListBox1, "DCA", "DCB")
-            Answer(Sub() f.Button1.PerformClick())
+            CheckLockout(f, "jdoe", "DCA", "DCB")
             Assert.Equal({"You must select atleast one item to proceed"}, Answer(Sub() f.btnchecklogs.PerformClick()))
             Check(f.CheckedListBox2, "DC:DCA", "DC:DCB")
             Assert.Empty(Answer(Sub() f.btnchecklogs.PerformClick()))

@@ -22,6 +22,14 @@ Module Ui
         Next
     End Sub
 
+    ''' <summary>Presses "Check Lock out Status" for a user on the named DCs; returns the messages.</summary>
+    Function CheckLockout(ByVal f As Form1, ByVal user As String, ByVal ParamArray dcs() As String) As List(Of String)
+        f.TabControl1.SelectedIndex = 0
+        f.TextBox1.Text = user
+        Check(f.CheckedListBox1, dcs)
+        Return Answer(Sub() f.Button1.PerformClick())
+    End Function
+
     ''' <summary>Runs a click, answering with the named button where the box has it, else OK.</summary>
     Function Answer(ByVal click As Action, Optional ByVal button As String = "OK") As List(Of String)
         Dim texts As New List(Of String)
