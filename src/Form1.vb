@@ -15,6 +15,9 @@ Public Class Form1
     Private Const ADS_SCOPE_SUBTREE = 2
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.StartPosition = FormStartPosition.CenterScreen
+        ' Dates are turned into text and split back as "M/d/yyyy h:mm:ss AM|PM", whatever the
+        ' machine's culture.
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
         loaddcs()
     End Sub
     ''' <summary>
@@ -162,13 +165,13 @@ Public Class Form1
                 objRoot = GetObject("LDAP://RootDSE")
                 adconfignamecontext = objRoot.Get("configurationNamingContext")
 
-                ' The configuration context looks like "CN=Configuration,DC=ad,DC=test". Elements
-                ' 1 and 2 give "DC=ad,DC=test" as the search base.
+                ' The configuration context looks like "CN=Configuration,DC=ad,DC=test". All
+                ' that follows element 0 gives "DC=ad,DC=test", the forest root, as the search base.
                 stringsplit = Split(adconfignamecontext, ",") 'split the string of each dc name
 
-                'compile the DC name first part of dc,second part of dc
+                'compile the DC name from every part after the first
 
-                adconfignamecontext = stringsplit(1) & "," & stringsplit(2)
+                adconfignamecontext = Mid(adconfignamecontext, Len(stringsplit(0)) + 2)
 
 
                 'Create a connection object to active directory and also create a command object based 
@@ -480,7 +483,8 @@ Public Class Form1
 
 
                     ' Multiply the timezone bias value with -1.. Reason in detail in Technet article
-                    timezoneval1 = timezoneval1 * -1
+                    ' It is padded to three digits, e.g. "000" or "-060", as the WMI offset is fixed width.
+                    timezoneval1 = Format(timezoneval1 * -1, "000;-000")
                     'Check if it contains a negative sign, if not append a plus sign
                     If Mid(timezoneval1, 1, 1) <> "-" Then
                         timezoneval1 = "+" & timezoneval1
@@ -691,8 +695,8 @@ Public Class Form1
                             adconfignamecontext = objRoot.Get("configurationNamingContext")
 
                             configstring = Split(adconfignamecontext, ",") 'split the string of each dc name
-                            'compile the DC name first part of dc,second part of dc
-                            adconfignamecontext = configstring(1) & "," & configstring(2)
+                            'compile the DC name from every part after the first
+                            adconfignamecontext = Mid(adconfignamecontext, Len(configstring(0)) + 2)
 
                             objConnection = CreateObject("ADODB.Connection")
                             objCommand = CreateObject("ADODB.Command")
@@ -816,15 +820,16 @@ Public Class Form1
 
 
                 ' Multiply the timezone bias value with -1.. Reason in detail in Technet article
-                timezoneval1 = timezoneval1 * -1
+                ' It is padded to three digits, e.g. "000" or "-060", as the WMI offset is fixed width.
+                timezoneval1 = Format(timezoneval1 * -1, "000;-000")
                 'Check if it contains a negative sign, if not append a plus sign
                 If Mid(timezoneval1, 1, 1) <> "-" Then
                     timezoneval1 = "+" & timezoneval1
                 End If
 
                 ' Assigning the picker's Value to a String uses the current culture's date format,
-                ' and the splits below expect "M/d/yyyy h:mm:ss AM|PM". The picker shows only the
-                ' time, but Value also carries the date.
+                ' and the splits below expect "M/d/yyyy h:mm:ss AM|PM". The picker shows the date
+                ' and the time.
                 date1 = DateTimePicker1.Value
                 splitdatetime = Split(date1, " ", -1, CompareMethod.Binary)
                 timestring = splitdatetime(0)
@@ -900,7 +905,7 @@ Public Class Form1
                     tboxlogs.Text += (Item1.message & vbCrLf & "****************************" & vbCrLf)
 
                 Next
-                If tboxlogs.Text = "" Then
+                If logCollection.Count = 0 Then
                     tboxlogs.Text = "No event logs were found for the given time and date"
 
                 End If

@@ -48,8 +48,12 @@ Public Class SWbemServices
                 End Function)).Select(Function(e) New Win32_NTLogEvent(e)).ToList()
     End Function
 
-    ''' <summary>A WMI datetime "yyyymmddHHMMSS.mmmmmm+UUU" as UTC; UUU is minutes after UTC.</summary>
+    ''' <summary>
+    ''' A WMI datetime "yyyymmddHHMMSS.mmmmmm+UUU" as UTC; UUU is minutes after UTC, always three
+    ''' digits. Any other form makes the query invalid.
+    ''' </summary>
     Private Shared Function PointInTime(ByVal value As String) As Date
+        If Not Regex.IsMatch(value, "^\d{14}\.\d{6}[+-]\d{3}$") Then Throw New COMException("Invalid query", &H80041017)
         Dim local = Date.ParseExact(value.Substring(0, 21), "yyyyMMddHHmmss.ffffff", Globalization.CultureInfo.InvariantCulture)
         Return local.AddMinutes(-CInt(value.Substring(21)))
     End Function

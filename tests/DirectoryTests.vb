@@ -1,6 +1,6 @@
 Public Class DirectoryTests
     Private Const LockedOnA = "DC:DCA; Lockout Time - 3/5/2010 2:01:02 PM; Bad pwd time - 3/5/2010 2:01:02 PM; Bad pwd count - 3"
-    Private Const BadPasswordOnB = "DC:DCB; Lockout Time - NA; Bad pwd time - 3/5/2010 7:05:41 AM; Bad pwd count - 1"
+    Private Const BadPasswordOnB = "DC:DCB; Lockout Time - NA; Bad pwd time - 3/5/2010 11:05:41 AM; Bad pwd count - 1"
 
     <Fact>
     Public Sub DcListFillsOnStart()

@@ -1,6 +1,8 @@
 Public Class EventLogTests
     <Fact>
     Public Sub AuditFailuresAtTheLockoutOrBadPasswordTime()
+        ' A machine whose culture writes dates as "05/03/2010 14:01:02".
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         Using f = Open()
             CheckLockout(f, "jdoe", "DCA", "DCB")
             Assert.Equal({"You must select atleast one item to proceed"}, Answer(Sub() f.btnchecklogs.PerformClick()))
@@ -41,6 +43,7 @@ Public Class EventLogTests
     Public Sub EventLogQueryListsEveryEventAtThatSecond()
         Using f = Open()
             Assert.Empty(Query(f, "DCA", #3/5/2010 2:01:02 PM#))
+            Assert.Equal("3/5/2010 2:01:02 PM", f.DateTimePicker1.Text)
             Assert.Contains("jdoe failed from WS1", f.tboxlogs.Text)
             Assert.Contains("jdoe locked out", f.tboxlogs.Text)
             Assert.DoesNotContain("one second later", f.tboxlogs.Text)
