@@ -382,21 +382,21 @@ Public Class Form1
         Dim eventlogtime As String = ""
         Dim flag As Integer = 1
         Dim logtobeviewed As String = ""
-        Dim twentyfourhours As String = ""
+        Dim ampm As String = ""
         Dim adserver As String
         Dim splittedServerName As Array
         Dim splitteds As String
         Dim splittime As Array
         Dim timezoneval1
         Dim splitdatetime As Array
-        Dim timestring As String
+        Dim datestring As String
         Dim seconds As String
         Dim minutes As String
         Dim hour As String
         Dim day As String
         Dim month As String
-        Dim eventdate As String
-        Dim timezone As String
+        Dim year As String
+        Dim clocktime As String
         Dim objwmiService As Object
         Dim colprops As String
         Dim timezoneval As Object
@@ -495,14 +495,13 @@ Public Class Form1
                     splitdatetime = Split(logtobeviewed, " ", -1, CompareMethod.Binary)
 
                     ' The time text is expected as "M/d/yyyy h:mm:ss AM|PM", e.g. "3/5/2010
-                    ' 2:07:09 PM". Element 0 is the date, 1 the clock time (held in timezone), and
-                    ' 2 the AM/PM mark.
-                    timestring = splitdatetime(0)
-                    timezone = splitdatetime(1)
-                    twentyfourhours = splitdatetime(2)
-                    splitdatetime = Split(timestring, "/", -1, CompareMethod.Binary)
+                    ' 2:07:09 PM". Element 0 is the date, 1 the clock time, and 2 the AM/PM mark.
+                    datestring = splitdatetime(0)
+                    clocktime = splitdatetime(1)
+                    ampm = splitdatetime(2)
+                    splitdatetime = Split(datestring, "/", -1, CompareMethod.Binary)
 
-                    eventdate = splitdatetime(2)
+                    year = splitdatetime(2)
                     month = splitdatetime(0)
                     day = splitdatetime(1)
                     ' Change the month and date to double digits if they are not already
@@ -516,19 +515,19 @@ Public Class Form1
                     End If
                     '  Split the time first into hours min and seconds
                     '  And add the time zone bias 
-                    splittime = Split(timezone, ":", -1, CompareMethod.Binary)
+                    splittime = Split(clocktime, ":", -1, CompareMethod.Binary)
                     hour = splittime(0)
                     minutes = splittime(1)
                     seconds = splittime(2)
 
                     ' convert to 24 hours convention if it is PM
-                    If twentyfourhours = "PM" And hour <> 12 Then
+                    If ampm = "PM" And hour <> 12 Then
 
                         ' Hours 1 to 11 PM gain 12, 12 PM stays 12 and 12 AM becomes "00", giving
                         ' 0 to 23.
                         hour = CDbl(hour) + 12
 
-                    ElseIf twentyfourhours = "AM" And hour = 12 Then
+                    ElseIf ampm = "AM" And hour = 12 Then
 
                         hour = "00"
 
@@ -551,7 +550,7 @@ Public Class Form1
                     ' Builds the WMI datetime yyyymmddHHMMSS.mmmmmm followed by the signed offset.
                     ' The example above with bias -120 becomes "20100305140709.000000+120". The
                     ' padding above is needed because the fields are fixed width.
-                    timestamp = eventdate & month & day & hour & minutes & seconds & ".000000" & timezoneval1
+                    timestamp = year & month & day & hour & minutes & seconds & ".000000" & timezoneval1
 
                     lblevtquerystatus.Text = "Querying event logs in " & adserver
 
@@ -775,21 +774,21 @@ Public Class Form1
         Dim objwmiService
         Dim timezoneval
         Dim colevents
-        Dim date1 As String
+        Dim pickeddate As String
         Dim seconds As String
         Dim minutes As String
         Dim hour As String
         Dim day As String
         Dim month As String
         Dim year As String
-        Dim timezone As String
+        Dim clocktime As String
         Dim splittime As Array
-        Dim date2 As Array
+        Dim splitdate As Array
         Dim timezoneval1
         Dim timestamp As String
-        Dim twentyfourhours As String
+        Dim ampm As String
         Dim splitdatetime As Array
-        Dim timestring As String
+        Dim datestring As String
         Dim colprops As String
         Dim Item1 As Object
 
@@ -830,16 +829,16 @@ Public Class Form1
                 ' Assigning the picker's Value to a String uses the current culture's date format,
                 ' and the splits below expect "M/d/yyyy h:mm:ss AM|PM". The picker shows the date
                 ' and the time.
-                date1 = DateTimePicker1.Value
-                splitdatetime = Split(date1, " ", -1, CompareMethod.Binary)
-                timestring = splitdatetime(0)
-                timezone = splitdatetime(1)
-                twentyfourhours = splitdatetime(2)
-                date2 = Split(timestring, "/", -1, CompareMethod.Binary)
+                pickeddate = DateTimePicker1.Value
+                splitdatetime = Split(pickeddate, " ", -1, CompareMethod.Binary)
+                datestring = splitdatetime(0)
+                clocktime = splitdatetime(1)
+                ampm = splitdatetime(2)
+                splitdate = Split(datestring, "/", -1, CompareMethod.Binary)
 
-                year = date2(2)
-                month = date2(0)
-                day = date2(1)
+                year = splitdate(2)
+                month = splitdate(0)
+                day = splitdate(1)
                 If Len(month) = 1 Then
                     month = "0" & month
                 End If
@@ -849,17 +848,17 @@ Public Class Form1
                 End If
                 ' Split the time first into hours min and seconds
                 ' And add the time zone bias 
-                splittime = Split(timezone, ":", -1, CompareMethod.Binary)
+                splittime = Split(clocktime, ":", -1, CompareMethod.Binary)
                 hour = splittime(0)
                 minutes = splittime(1)
                 seconds = splittime(2)
 
                 ' convert to 24 hours convention if it is PM
-                If twentyfourhours = "PM" And hour <> 12 Then
+                If ampm = "PM" And hour <> 12 Then
 
                     hour = CDbl(hour) + 12
 
-                ElseIf twentyfourhours = "AM" And hour = 12 Then
+                ElseIf ampm = "AM" And hour = 12 Then
 
                     hour = "00"
 
@@ -896,7 +895,7 @@ Public Class Form1
 
                 For Each Item1 In logCollection
 
-                    tboxlogs.Text += ("Time written: " & date1 & vbCrLf)
+                    tboxlogs.Text += ("Time written: " & pickeddate & vbCrLf)
                     tboxlogs.Text += ("User :" & Item1.user & vbCrLf)
                     tboxlogs.Text += ("Event code :" & Item1.eventcode & vbCrLf)
                     tboxlogs.Text += ("Log :" & Item1.logfile & vbCrLf)
