@@ -95,10 +95,9 @@ Public Class Form1
         Dim badpwdtimecomputed As String
         Dim currentselecteditem As String
         Dim flag As Integer
-        Dim timezone As String
         Dim i As Integer
         Dim colcheckeditems As Integer
-        Dim colprops As String
+        Dim timezonebias As String
         Dim colevtstring As String
         Dim erroraccess As Exception
 
@@ -121,7 +120,7 @@ Public Class Form1
             flag = 1
             For Each currentselecteditem In CheckedListBox1.CheckedItems
                 adserver = currentselecteditem
-                colprops = Nothing
+                timezonebias = Nothing
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 lblstatus.Text = "Trying to connect to " & adserver
                 lblstatus.Show()
@@ -139,8 +138,7 @@ Public Class Form1
                     ' &H80000002 is HKEY_LOCAL_MACHINE. ActiveTimeBias is the number of minutes to
                     ' add to the DC's local time to reach UTC, e.g. -120 for UTC+2.
                     objOU.GetDWORDValue(&H80000002, classKey, _
-                                              classValueName, colprops)
-                    timezone = colprops ' hold timezone
+                                              classValueName, timezonebias)
                     ' The bar's Maximum is 200 and each DC advances it twice (time zone, then
                     ' lockout data), so 2*n steps of 200/(2*n) fill it. With 4 DCs each step is
                     ' 25.
@@ -214,8 +212,8 @@ Public Class Form1
                     badpasswordtime = objOU.badpasswordtime
                     badpwdcount = objOU.badpwdcount ' get bad pwd count
                     ' compute badpwddate from the integer8 format to date format
-                    badpwdtimecomputed = Integer8Date(badpasswordtime, timezone)
-                    lockouttimecomputed = Integer8Date(lockouttime, timezone) ' compute lockoutdate from the integer8 format
+                    badpwdtimecomputed = Integer8Date(badpasswordtime, timezonebias)
+                    lockouttimecomputed = Integer8Date(lockouttime, timezonebias) ' compute lockoutdate from the integer8 format
                     colevtstring = "DC:" & adserver
 
                     'Combute what to be returned if the account is locked or not locked in the Dc
@@ -387,7 +385,7 @@ Public Class Form1
         Dim splittedServerName As Array
         Dim splitteds As String
         Dim splittime As Array
-        Dim timezoneval1
+        Dim utcoffset
         Dim splitdatetime As Array
         Dim datestring As String
         Dim seconds As String
@@ -398,8 +396,7 @@ Public Class Form1
         Dim year As String
         Dim clocktime As String
         Dim objwmiService As Object
-        Dim colprops As String
-        Dim timezoneval As Object
+        Dim timezonebias As String
         Dim colcheckeditems As Integer
         Dim item1 As Object
         Dim charvar As String
@@ -421,7 +418,7 @@ Public Class Form1
 
 
                 charvar = adserver
-                colprops = Nothing
+                timezonebias = Nothing
 
                 ' Search for the Domain Controller name
                 splittedServerName = Split(charvar, "; ", -1, CompareMethod.Binary)
@@ -462,8 +459,7 @@ Public Class Form1
 
                         ' Same bias as in Button1_Click: minutes to add to local time to get UTC.
                         objwmiService.GetDWORDValue(&H80000002, classKey, _
-                                                  classValueName, colprops)
-                        timezoneval = colprops
+                                                  classValueName, timezonebias)
 
                         ProgressBar2.Value = (200 / (colcheckeditems * 2)) * flag
                         ' increment the progressbar for the time zone bias for each server
@@ -479,15 +475,14 @@ Public Class Form1
                     ' WMI datetimes carry the offset from UTC in minutes, which is the negated
                     ' bias. A bias of -120 gives "+120" and a bias of 300 gives "-300". The plus
                     ' sign is added by hand because the format always needs a sign.
-                    timezoneval1 = timezoneval
 
 
                     ' Multiply the timezone bias value with -1.. Reason in detail in Technet article
                     ' It is padded to three digits, e.g. "000" or "-060", as the WMI offset is fixed width.
-                    timezoneval1 = Format(timezoneval1 * -1, "000;-000")
+                    utcoffset = Format(timezonebias * -1, "000;-000")
                     'Check if it contains a negative sign, if not append a plus sign
-                    If Mid(timezoneval1, 1, 1) <> "-" Then
-                        timezoneval1 = "+" & timezoneval1
+                    If Mid(utcoffset, 1, 1) <> "-" Then
+                        utcoffset = "+" & utcoffset
                     End If
                     ' Split the string obtained above into date time and timezone
                     ' to provide an easy access to manipulate it
@@ -550,7 +545,7 @@ Public Class Form1
                     ' Builds the WMI datetime yyyymmddHHMMSS.mmmmmm followed by the signed offset.
                     ' The example above with bias -120 becomes "20100305140709.000000+120". The
                     ' padding above is needed because the fields are fixed width.
-                    timestamp = year & month & day & hour & minutes & seconds & ".000000" & timezoneval1
+                    timestamp = year & month & day & hour & minutes & seconds & ".000000" & utcoffset
 
                     lblevtquerystatus.Text = "Querying event logs in " & adserver
 
@@ -772,7 +767,6 @@ Public Class Form1
 
         Dim systemname As String = txtsystemname.Text
         Dim objwmiService
-        Dim timezoneval
         Dim colevents
         Dim pickeddate As String
         Dim seconds As String
@@ -784,12 +778,12 @@ Public Class Form1
         Dim clocktime As String
         Dim splittime As Array
         Dim splitdate As Array
-        Dim timezoneval1
+        Dim utcoffset
         Dim timestamp As String
         Dim ampm As String
         Dim splitdatetime As Array
         Dim datestring As String
-        Dim colprops As String
+        Dim timezonebias As String
         Dim Item1 As Object
 
 
@@ -811,19 +805,17 @@ Public Class Form1
                 Dim classValueName As String = "ActiveTimeBias"
 
                 objwmiService.GetDWORDValue(&H80000002, classKey, _
-                                              classValueName, colprops)
-                timezoneval = colprops
+                                              classValueName, timezonebias)
                 ' Timezone
 
-                timezoneval1 = timezoneval
 
 
                 ' Multiply the timezone bias value with -1.. Reason in detail in Technet article
                 ' It is padded to three digits, e.g. "000" or "-060", as the WMI offset is fixed width.
-                timezoneval1 = Format(timezoneval1 * -1, "000;-000")
+                utcoffset = Format(timezonebias * -1, "000;-000")
                 'Check if it contains a negative sign, if not append a plus sign
-                If Mid(timezoneval1, 1, 1) <> "-" Then
-                    timezoneval1 = "+" & timezoneval1
+                If Mid(utcoffset, 1, 1) <> "-" Then
+                    utcoffset = "+" & utcoffset
                 End If
 
                 ' Assigning the picker's Value to a String uses the current culture's date format,
@@ -879,7 +871,7 @@ Public Class Form1
                     seconds = "0" & seconds
                 End If
 
-                timestamp = year & month & day & hour & minutes & seconds & ".000000" & timezoneval1
+                timestamp = year & month & day & hour & minutes & seconds & ".000000" & utcoffset
 
 
                 colevents = GetObject _
