@@ -79,7 +79,7 @@ Public Class Form1
         'Check lock out status 
 
 
-        Dim com As String = TextBox1.Text
+        Dim adsiuser As String = TextBox1.Text
         Dim adserver As String
         Dim lockouttime
         Dim badpasswordtime
@@ -187,7 +187,7 @@ Public Class Form1
                 objCommand.CommandText = _
                      "SELECT distinguishedName FROM 'LDAP://" & adconfignamecontext & _
                      "' WHERE objectCategory='user' AND sAMAccountName='" & _
-                      Replace(com, "'", "''") & "'"
+                      Replace(adsiuser, "'", "''") & "'"
                 Try
                     objRecordSet = objCommand.Execute()
                     ' On an empty result MoveFirst raises the ADO BOF/EOF error, which the Catch
@@ -375,15 +375,15 @@ Public Class Form1
         ' This checks for audit failers from security event logs only to find bad passwords
         ' It will check for bad password and lockout time created in all checked servers
 
-        Dim SplittedBadpwd As Array
-        Dim splittedDename As Array
+        Dim splittedlogtime As Array
+        Dim splittedDcname As Array
         Dim eventlogtime As String = ""
         Dim flag As Integer = 1
         Dim logtobeviewed As String = ""
         Dim ampm As String = ""
         Dim adserver As String
         Dim splittedServerName As Array
-        Dim splitteds As String
+        Dim timezoneerror As String
         Dim splittime As Array
         Dim utcoffset
         Dim splitdatetime As Array
@@ -399,10 +399,10 @@ Public Class Form1
         Dim timezonebias As String
         Dim colcheckeditems As Integer
         Dim item1 As Object
-        Dim charvar As String
+        Dim resultline As String
         Dim timestamp As String
-        Dim collogin As Object
-        Dim enotes As String
+        Dim objcimv2Service As Object
+        Dim eventlogerror As String
 
         Dim logCollection As Object
         tboxlogs.Text = "List of logs created at the time of lockout\badpassword" & vbNewLine
@@ -417,26 +417,26 @@ Public Class Form1
             For Each adserver In CheckedListBox2.CheckedItems
 
 
-                charvar = adserver
+                resultline = adserver
                 timezonebias = Nothing
 
                 ' Search for the Domain Controller name
-                splittedServerName = Split(charvar, "; ", -1, CompareMethod.Binary)
+                splittedServerName = Split(resultline, "; ", -1, CompareMethod.Binary)
 
-                splittedDename = Split(splittedServerName(0), ":", -1, CompareMethod.Binary)
+                splittedDcname = Split(splittedServerName(0), ":", -1, CompareMethod.Binary)
 
-                adserver = splittedDename(1)
+                adserver = splittedDcname(1)
                 tboxlogs.Text += ("Logs created in " & adserver & vbCrLf & "____________________" & vbCrLf)
                 ' A locked account is searched at its lockout time. Otherwise the bad password
                 ' time in element 2 is used.
                 If splittedServerName(1) <> "Lockout Time - NA" Then
-                    SplittedBadpwd = Split(splittedServerName(1), " - ", -1, CompareMethod.Binary)
-                    eventlogtime = SplittedBadpwd(1)
+                    splittedlogtime = Split(splittedServerName(1), " - ", -1, CompareMethod.Binary)
+                    eventlogtime = splittedlogtime(1)
 
                 Else
                     If splittedServerName(1) = "Lockout Time - NA" Then
-                        SplittedBadpwd = Split(splittedServerName(2), " - ", -1, CompareMethod.Binary)
-                        eventlogtime = SplittedBadpwd(1)
+                        splittedlogtime = Split(splittedServerName(2), " - ", -1, CompareMethod.Binary)
+                        eventlogtime = splittedlogtime(1)
                     Else
                         tboxlogs.Text += "No time has been input to query the event logs.. "
                         tboxlogs.Text += "This may occur if both lockout time and bad pwd time is none"
@@ -466,9 +466,9 @@ Public Class Form1
                         flag = flag + 1
 
                     Catch
-                        splitteds = "Cannot query time zone information from " & adserver
-                        splitteds += ". Make sure that the computer is in network and you have enough privileges"
-                        MessageBox.Show(splitteds)
+                        timezoneerror = "Cannot query time zone information from " & adserver
+                        timezoneerror += ". Make sure that the computer is in network and you have enough privileges"
+                        MessageBox.Show(timezoneerror)
                         Continue For
                     End Try
 
@@ -552,11 +552,11 @@ Public Class Form1
 
                     System.Windows.Forms.Application.DoEvents()
                     Try
-                        collogin = GetObject _
+                        objcimv2Service = GetObject _
                        ("winmgmts:\\" & adserver & _
                             "\root\cimv2")
                         ' Get the audit failure logs written at that time as a collection
-                        logCollection = collogin.execquery("select * from win32_ntlogevent where timewritten ='" & timestamp & "' and type = 'audit failure'")
+                        logCollection = objcimv2Service.execquery("select * from win32_ntlogevent where timewritten ='" & timestamp & "' and type = 'audit failure'")
                         For Each item1 In logCollection
 
                             tboxlogs.Text += ("Time written: " & logtobeviewed & vbCrLf)
@@ -568,9 +568,9 @@ Public Class Form1
                             tboxlogs.Text += (item1.message & vbCrLf & "****************************" & vbCrLf)
                         Next
                     Catch
-                        enotes = "Cannot query eventlogs from" & adserver
-                        enotes += ". Make sure that the computer is in network and you have enough privileges"
-                        MessageBox.Show(enotes)
+                        eventlogerror = "Cannot query eventlogs from" & adserver
+                        eventlogerror += ". Make sure that the computer is in network and you have enough privileges"
+                        MessageBox.Show(eventlogerror)
                         ' A DC whose event log cannot be read is skipped without advancing the
                         ' bar.
                         Continue For
@@ -705,7 +705,7 @@ Public Class Form1
                                  "SELECT distinguishedName FROM 'LDAP://" & adconfignamecontext & _
                                  "' WHERE objectCategory='user' " & _
                                   "AND sAMAccountName='" & Replace(adsiuser, "'", "''") & "'"
-                        Catch querydsidepk As Exception
+                        Catch errorquery As Exception
                             MessageBox.Show("Cannot query Active directory in" & adserver & ". Make sure you have sufficient privileges")
 
                             Continue For
@@ -767,7 +767,7 @@ Public Class Form1
 
         Dim systemname As String = txtsystemname.Text
         Dim objwmiService
-        Dim colevents
+        Dim objcimv2Service
         Dim pickeddate As String
         Dim seconds As String
         Dim minutes As String
@@ -874,7 +874,7 @@ Public Class Form1
                 timestamp = year & month & day & hour & minutes & seconds & ".000000" & utcoffset
 
 
-                colevents = GetObject _
+                objcimv2Service = GetObject _
                        ("winmgmts:\\" & systemname & _
                             "\root\cimv2")
                 ' Get the logs written at that time as a collection
@@ -882,7 +882,7 @@ Public Class Form1
                 Dim logCollection As Object
 
                 ' Same exact-second match as in btnchecklogs_Click.
-                logCollection = colevents.execquery("select * from win32_ntlogevent where timewritten ='" & timestamp & "'")
+                logCollection = objcimv2Service.execquery("select * from win32_ntlogevent where timewritten ='" & timestamp & "'")
 
 
                 For Each Item1 In logCollection
