@@ -630,7 +630,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Label2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dcloaderr.Click
+    Private Sub dcloaderr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dcloaderr.Click
 
     End Sub
 
@@ -645,7 +645,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Label2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblinfo.Click
+    Private Sub lblinfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblinfo.Click
 
     End Sub
 
@@ -922,7 +922,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c1selall.Click
+    Private Sub c1selall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c1selall.Click
         ' Button to select all items in the  check box
 
         Dim intGbl As Integer
@@ -932,7 +932,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c1deselall.Click
+    Private Sub c1deselall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c1deselall.Click
         ' Button to deselect all items in the  check box
         Dim intGbl As Integer
         For intGbl = 0 To CheckedListBox1.Items.Count - 1
