@@ -94,7 +94,7 @@ Public Class Form1
         Dim lockouttimecomputed As String
         Dim badpwdtimecomputed As String
         Dim currentselecteditem As String
-        Dim flag As Integer
+        Dim progressstep As Integer
         Dim i As Integer
         Dim colcheckeditems As Integer
         Dim timezonebias As String
@@ -117,7 +117,7 @@ Public Class Form1
             ' Reset flag for checking if account is locked in any DC
             intaccountlocked = 0
             ProgressBar1.Show()
-            flag = 1
+            progressstep = 1
             For Each currentselecteditem In CheckedListBox1.CheckedItems
                 adserver = currentselecteditem
                 timezonebias = Nothing
@@ -142,13 +142,13 @@ Public Class Form1
                     ' The bar's Maximum is 200 and each DC advances it twice (time zone, then
                     ' lockout data), so 2*n steps of 200/(2*n) fill it. With 4 DCs each step is
                     ' 25.
-                    ProgressBar1.Value = (200 / (colcheckeditems * 2)) * flag
-                    flag = flag + 1
+                    ProgressBar1.Value = (ProgressBar1.Maximum / (colcheckeditems * 2)) * progressstep
+                    progressstep = progressstep + 1
 
                 Catch erroraccess
                     MsgBox("Cannot query time zone information from " & adserver & ". Make sure you are connected to network and have sufficient privilleges to this computer")
-                    ProgressBar1.Value = (200 / (colcheckeditems * 2)) * flag
-                    flag = flag + 1
+                    ProgressBar1.Value = (ProgressBar1.Maximum / (colcheckeditems * 2)) * progressstep
+                    progressstep = progressstep + 1
                     ' A DC without a bias is skipped, and the bar is advanced first so the later
                     ' steps still line up.
                     Continue For
@@ -250,15 +250,15 @@ Public Class Form1
                     ' Items start unchecked, so the user picks which DCs to search in the event
                     ' log step.
                     CheckedListBox2.Items.Add(colevtstring, CheckState.Unchecked)
-                    ProgressBar1.Value = (200 / (colcheckeditems * 2)) * flag
-                    flag = flag + 1
+                    ProgressBar1.Value = (ProgressBar1.Maximum / (colcheckeditems * 2)) * progressstep
+                    progressstep = progressstep + 1
                 Catch erradsi1 As Exception
 
                     i = 1
                     MessageBox.Show(erradsi1.Message & vbCrLf & "This problem can occur if user name cannot be found," & _
                         "no lockout policy is in effect for the user or if you don't have sufficient privilleges in " & adserver)
-                    ProgressBar1.Value = (200 / (colcheckeditems * 2)) * flag
-                    flag = flag + 1
+                    ProgressBar1.Value = (ProgressBar1.Maximum / (colcheckeditems * 2)) * progressstep
+                    progressstep = progressstep + 1
                     Continue For
                 End Try
             Next
@@ -378,7 +378,7 @@ Public Class Form1
         Dim splittedlogtime As Array
         Dim splittedDcname As Array
         Dim eventlogtime As String = ""
-        Dim flag As Integer = 1
+        Dim progressstep As Integer = 1
         Dim logtobeviewed As String = ""
         Dim ampm As String = ""
         Dim adserver As String
@@ -461,9 +461,9 @@ Public Class Form1
                         objwmiService.GetDWORDValue(&H80000002, classKey, _
                                                   classValueName, timezonebias)
 
-                        ProgressBar2.Value = (200 / (colcheckeditems * 2)) * flag
+                        ProgressBar2.Value = (ProgressBar2.Maximum / (colcheckeditems * 2)) * progressstep
                         ' increment the progressbar for the time zone bias for each server
-                        flag = flag + 1
+                        progressstep = progressstep + 1
 
                     Catch
                         timezoneerror = "Cannot query time zone information from " & adserver
@@ -577,9 +577,9 @@ Public Class Form1
 
                     End Try
 
-                    ProgressBar2.Value = (200 / (colcheckeditems * 2)) * flag
+                    ProgressBar2.Value = (ProgressBar2.Maximum / (colcheckeditems * 2)) * progressstep
                     ' Increment the progress bar for additional query in the security log
-                    flag = flag + 1
+                    progressstep = progressstep + 1
                 End If
 
             Next
