@@ -95,7 +95,6 @@ Public Class Form1
         Dim badpwdtimecomputed As String
         Dim currentselecteditem As String
         Dim progressstep As Integer
-        Dim i As Integer
         Dim colcheckeditems As Integer
         Dim timezonebias As String
         Dim colevtstring As String
@@ -254,7 +253,6 @@ Public Class Form1
                     progressstep = progressstep + 1
                 Catch erradsi1 As Exception
 
-                    i = 1
                     MessageBox.Show(erradsi1.Message & vbCrLf & "This problem can occur if user name cannot be found," & _
                         "no lockout policy is in effect for the user or if you don't have sufficient privilleges in " & adserver)
                     ProgressBar1.Value = (ProgressBar1.Maximum / (colcheckeditems * 2)) * progressstep
@@ -377,7 +375,6 @@ Public Class Form1
 
         Dim splittedlogtime As Array
         Dim splittedDcname As Array
-        Dim eventlogtime As String = ""
         Dim progressstep As Integer = 1
         Dim logtobeviewed As String = ""
         Dim ampm As String = ""
@@ -431,19 +428,18 @@ Public Class Form1
                 ' time in element 2 is used.
                 If splittedServerName(1) <> "Lockout Time - NA" Then
                     splittedlogtime = Split(splittedServerName(1), " - ", -1, CompareMethod.Binary)
-                    eventlogtime = splittedlogtime(1)
+                    logtobeviewed = splittedlogtime(1)
 
                 Else
                     If splittedServerName(1) = "Lockout Time - NA" Then
                         splittedlogtime = Split(splittedServerName(2), " - ", -1, CompareMethod.Binary)
-                        eventlogtime = splittedlogtime(1)
+                        logtobeviewed = splittedlogtime(1)
                     Else
                         tboxlogs.Text += "No time has been input to query the event logs.. "
                         tboxlogs.Text += "This may occur if both lockout time and bad pwd time is none"
                     End If
                 End If
 
-                logtobeviewed = eventlogtime
                 lblevtquerystatus.Text = "trying to connect to " & adserver
                 lblevtquerystatus.Show()
                 System.Windows.Forms.Application.DoEvents()
@@ -668,7 +664,6 @@ Public Class Form1
         Dim objConnection
         Dim objCommand
         Dim objRecordSet
-        Dim checkedcount As Integer = CheckedListBox1.CheckedItems.Count
         Dim adserver As String
 
         Dim adsiuser As String
